@@ -286,7 +286,9 @@ Partial Class frmMain
         'NotifyIcon1
         '
         Me.NotifyIcon1.Icon = CType(resources.GetObject("NotifyIcon1.Icon"), System.Drawing.Icon)
+        Me.NotifyIcon1.ContextMenu = Me.ContextMenu1
         Me.NotifyIcon1.Text = "Contacts Syncronizer"
+        Me.NotifyIcon1.Visible = True
         '
         'mnuOpen
         '

@@ -16,6 +16,7 @@ Public Class frmMain
 #Region " Global Declarations "
 
     Private bolDebug As Boolean
+    Private registeredTo As String
 
 #End Region
 
