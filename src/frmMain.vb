@@ -274,7 +274,7 @@ Public Class frmMain
         ' Anything edited only in the to-folder is lost.
         On Error Resume Next
         toFolder.Folders.Item(toFolderName).Delete()
-        On Error GoTo 0
+        On Error GoTo ErrorHandler
         lblStatus.Text = "Creating Outlook to-folder..."
         lblStatus.Refresh()
         If bolDebug = True Then MsgBox("Operation 4: Starting...")
