@@ -42,8 +42,10 @@ Public Class Harness
     Private Sub RunSteps(ByVal steps As Action(Of Harness))
         Try
             If steps IsNot Nothing Then steps(Me)
+        Catch ex As Exception
+            failure = ex
         Finally
-            Form.Close()
+            Application.ExitThread()
         End Try
     End Sub
 
