@@ -17,4 +17,18 @@ Public Class StartTests
         Assert.StartsWith("frmAbout: ", h.Dialogs(1))
         Assert.Contains("Visit http://www.vendor.example/ContactsSyncronizer to register your copy.", h.Dialogs(1))
     End Sub
+
+    <Fact>
+    Public Sub TrayMenuOpensTheWindow()
+        Dim icon As NotifyIcon = Nothing
+        Dim shown As Boolean
+        Harness.Run(Sub(h)
+                        icon = h.Form.GetType().GetProperty("NotifyIcon1", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(h.Form)
+                        h.Form.Visible = False
+                        icon.ContextMenu.MenuItems(0).PerformClick()
+                        shown = h.Form.Visible
+                    End Sub)
+        Assert.True(icon.Visible)
+        Assert.True(shown)
+    End Sub
 End Class
