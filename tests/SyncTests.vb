@@ -4,6 +4,8 @@ Imports Xunit
 
 ' The Start button's copy run, on a store file for the Outlook stand-in that each test writes.
 Public Class SyncTests
+    Implements IDisposable
+
     Private ReadOnly storePath As String = IO.Path.GetTempFileName()
     Private status As String
     Private enabled As Boolean
@@ -103,5 +105,9 @@ Public Class SyncTests
         Assert.Equal("Done synchronizing.", h.Dialogs.Last())
         Assert.Equal("Ready", status)
         Assert.True(enabled)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        IO.File.Delete(storePath)
     End Sub
 End Class
